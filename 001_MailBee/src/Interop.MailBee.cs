@@ -158,6 +158,9 @@ namespace MailBee {
         [MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
         [DispId(56)]
         public virtual extern int GetMailboxQuota([In, MarshalAs(UnmanagedType.BStr)] string MailboxName);
+        public virtual extern event _IIMAP4Events_OnReceiveDataEventHandler OnReceiveData;
+        public virtual extern event _IIMAP4Events_OnStatusChangeEventHandler OnStatusChange;
+        public virtual extern event _IIMAP4Events_OnAlertEventHandler OnAlert;
     }
 
     /// <summary>

@@ -46,6 +46,29 @@ Module Module2
 
     End Function
 
+    ''' <summary>
+    ''' Shows the registration form while config.ini can't be read. True once it can.
+    ''' </summary>
+    Public Function Register() As Boolean
+        If Not ReadRegMasterValues() Then RF.ShowDialog()
+        Return ReadRegMasterValues()
+    End Function
+
+    ''' <summary>
+    ''' Makes bin\Database\PMS.mdb from the schema shipped beside it when it is missing. A
+    ''' database that is there is never touched.
+    ''' </summary>
+    Public Sub MakeDatabase()
+        Dim folder As String = Environment.CurrentDirectory & "\bin\Database\"
+        If File.Exists(folder & "PMS.mdb") Then Exit Sub
+        Dim db As New ADODB.Connection
+        db.Open("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & folder & "PMS.mdb;Persist Security Info=False")
+        For Each statement As String In Split(File.ReadAllText(folder & "schema.sql"), ";")
+            If statement.Trim <> "" Then db.Execute(statement)
+        Next
+        db.Close()
+    End Sub
+
     Public Function EstablishConnection() As Boolean
 
         Try

@@ -40,6 +40,34 @@ Partial Friend NotInheritable Class MySettings
             Return defaultInstance
         End Get
     End Property
+
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("ftp://files.example/")> _
+    Public ReadOnly Property FtpServer() As String
+        Get
+            Return CType(Me("FtpServer"), String)
+        End Get
+    End Property
+
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("mail.company.example")> _
+    Public ReadOnly Property SmtpServer() As String
+        Get
+            Return CType(Me("SmtpServer"), String)
+        End Get
+    End Property
+
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("25")> _
+    Public ReadOnly Property SmtpPort() As Integer
+        Get
+            Return CType(Me("SmtpPort"), Integer)
+        End Get
+    End Property
+
+    <Global.System.Configuration.ApplicationScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("http://glassdata.example/download/products.txt")> _
+    Public ReadOnly Property ProductsPage() As String
+        Get
+            Return CType(Me("ProductsPage"), String)
+        End Get
+    End Property
 End Class
 
 Namespace My

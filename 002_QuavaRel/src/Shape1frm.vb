@@ -487,7 +487,7 @@ Public Class Shape1frm
         ' The path is relative to the process's current directory, not the executable's folder.
         ' Starting the program from another working directory makes Image.FromFile throw
         ' FileNotFoundException for every shape.
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape1c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape1c.gif")
         shape1.Image = img
         ' hide1 runs first so only this shape's boxes end up visible. The v calls after it can
         ' come in any order, because focus order comes from the designer TabIndex values, not from
@@ -513,7 +513,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape2_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape2c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape2c.gif")
         shape1.Image = img
         hide1()
         hv()
@@ -541,7 +541,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape3_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape3c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape3c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -567,7 +567,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape4_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape4c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape4c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -596,7 +596,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape5_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape5c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape5c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -623,7 +623,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape6_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape6c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape6c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -648,7 +648,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape7_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape7c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape7c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -675,7 +675,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape8_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape8c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape8c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -702,7 +702,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape9_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape9c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape9c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -730,7 +730,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape10_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape10c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape10c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -758,7 +758,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape11_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape11c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape11c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -784,7 +784,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape12_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape12c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape12c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -809,7 +809,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape13_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape13c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape13c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -835,7 +835,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape14_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape14c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape14c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -861,7 +861,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape15_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape15c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape15c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -887,7 +887,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape16_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape16c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape16c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -913,7 +913,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape17_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape17c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape17c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -939,7 +939,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape18_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape18c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape18c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -965,7 +965,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape19_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape19c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape19c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -982,7 +982,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape20_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape20c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape20c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -994,7 +994,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape21_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape21c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape21c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1006,7 +1006,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape22_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape22c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape22c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1018,7 +1018,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape23_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape23c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape23c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1030,7 +1030,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape24_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape24c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape24c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1056,7 +1056,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape25_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape25c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape25c.gif")
         shape1.Image = img
         hide1()
         hv()
@@ -1081,7 +1081,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape26_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape26c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape26c.gif")
         shape1.Image = img
         hide1()
         hv()
@@ -1108,7 +1108,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape27_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape27c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape27c.gif")
         shape1.Image = img
         hide1()
         rv()
@@ -1134,7 +1134,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape28_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape28c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape28c.gif")
         shape1.Image = img
         hide1()
         rv()
@@ -1149,7 +1149,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape29_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape29c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape29c.gif")
         shape1.Image = img
         hide1()
         rv()
@@ -1162,7 +1162,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape33_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape33c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape33c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1176,7 +1176,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape34_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape34c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape34c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1214,7 +1214,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape37_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape37c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape37c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -1234,7 +1234,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape38_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape38c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape38c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -1259,7 +1259,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape40_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape40c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape40c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -1275,7 +1275,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape41_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape41c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape41c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1290,7 +1290,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape42_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape42c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape42c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1307,7 +1307,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape43_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape43c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape43c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1321,7 +1321,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape45_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape45c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape45c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1336,7 +1336,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape46_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape46c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape46c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1352,7 +1352,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape47_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape47c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape47c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1368,7 +1368,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape48_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape48c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape48c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1384,7 +1384,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape49_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape49c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape49c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1399,7 +1399,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape50_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape50c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape50c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1411,7 +1411,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape51_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape51c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape51c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1423,7 +1423,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape52_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape52c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape52c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1436,7 +1436,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape53_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape53c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape53c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1448,7 +1448,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape54_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape54c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape54c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -1465,7 +1465,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape55_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape55c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape55c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1481,7 +1481,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape56_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape56c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape56c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1497,7 +1497,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape57_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape57c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape57c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1513,7 +1513,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape58_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape58c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape58c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1529,7 +1529,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape59_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape59c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape59c.gif")
         shape1.Image = img
         hide1()
         ' Shape 59 shows only H; every other size goes back as 0.
@@ -1540,7 +1540,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape60_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape60c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape60c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1552,7 +1552,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape61_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape61c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape61c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1565,7 +1565,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape62_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape62c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape62c.gif")
         shape1.Image = img
         hide1()
         lv()
@@ -1573,7 +1573,7 @@ Public Class Shape1frm
         r1v()
     End Function
     Function shape63_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape63c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape63c.gif")
         shape1.Image = img
         hide1()
         l1v()
@@ -1588,7 +1588,7 @@ Public Class Shape1frm
     End Sub
 
     Function shape44_shape() As Boolean
-        img = Image.FromFile(Environment.CurrentDirectory & "\shape\shape44c.gif")
+        img = Image.FromFile(Environment.CurrentDirectory & "/shape/shape44c.gif")
         shape1.Image = img
         hide1()
         l1v()

@@ -82,7 +82,7 @@ End Sub
 
 
 Public Sub put()
-    If Not UploadFile(filename, "ftp://files.example/" & srfilename, "YOUR_FTP_USER", "YOUR_FTP_PASSWORD") Then
+    If Not UploadFile(filename, My.Settings.FtpServer & srfilename, "YOUR_FTP_USER", "YOUR_FTP_PASSWORD") Then
         ErrorOut(Err.LastDllError, filename)
         OrdersFrm.labelStatus.Text = "Please contect support on 000 000 0000"
     Else

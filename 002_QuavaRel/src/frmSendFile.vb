@@ -257,7 +257,7 @@ Public Class frmSendFile
             Dim TheUserName As String = "SMTP_USER"
             Dim ThePassword As String = "SMTP_PASSWORD"
 
-            Dim Smtp_Server As New SmtpClient("mail.company.example")
+            Dim Smtp_Server As New SmtpClient(My.Settings.SmtpServer, My.Settings.SmtpPort)
             Dim BasicAuthenticationInfo As _
                 New System.Net.NetworkCredential(TheUserName, ThePassword)
 
@@ -345,7 +345,7 @@ Public Class frmSendFile
                 proci.Verb = "Open"
                 proci.WindowStyle = ProcessWindowStyle.Maximized
 
-                proci.FileName = Application.StartupPath & "\bin\datafiles\" & grdRecords.TextMatrix(grdRecords.RowSel, 6).ToString
+                proci.FileName = IO.Path.Combine(Application.StartupPath, "bin", "DataFiles", grdRecords.TextMatrix(grdRecords.RowSel, 6).ToString)
                 proci.UseShellExecute = True
 
                 proc.StartInfo = proci

@@ -31,7 +31,7 @@ Partial Class frmUpdate
         Me.ProgressBar1 = New System.Windows.Forms.ProgressBar
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
         Me.Label1 = New System.Windows.Forms.Label
-        Me.WebBrowser1 = New System.Windows.Forms.WebBrowser
+        Me.WebBrowser1 = New HttpBrowser.WebBrowser
         Me.TableLayoutPanel1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -126,7 +126,7 @@ Partial Class frmUpdate
         Me.WebBrowser1.Name = "WebBrowser1"
         Me.WebBrowser1.Size = New System.Drawing.Size(116, 103)
         Me.WebBrowser1.TabIndex = 4
-        Me.WebBrowser1.Url = New System.Uri("http://glassdata.example/download/products.txt", System.UriKind.Absolute)
+        Me.WebBrowser1.Url = New System.Uri(My.Settings.ProductsPage, System.UriKind.Absolute)
         Me.WebBrowser1.Visible = False
         '
         'frmUpdate
@@ -162,6 +162,6 @@ Partial Class frmUpdate
     Friend WithEvents cmdUpdate As System.Windows.Forms.Button
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Friend WithEvents Label1 As System.Windows.Forms.Label
-    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
+    Friend WithEvents WebBrowser1 As HttpBrowser.WebBrowser
 
 End Class
