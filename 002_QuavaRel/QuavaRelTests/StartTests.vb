@@ -1,0 +1,36 @@
+Imports Xunit
+
+Public Class StartTests
+    <Fact>
+    Public Sub RegistrationWritesConfigAndTheMainWindowReadsIt()
+        UI.Run(Sub()
+                   IO.File.Delete("bin/Database/config.ini")
+                   Assert.False(ReadRegMasterValues())
+                   Dim clicks As Integer = 0
+                   UI.OnDialog(Sub(f)
+                                   Dim reg As RegisterFrm = CType(f, RegisterFrm)
+                                   reg.btnOk.PerformClick()
+                                   reg.CustIDtxt.Text = "100"
+                                   reg.strCustomername.Text = "Acme Glass"
+                                   reg.OrderNum.Value = 7
+                                   reg.btnOk.PerformClick()
+                               End Sub)
+                   Assert.True(Register())
+                   Assert.Equal({"Customer ID can not be Blank"}, UI.Messages)
+                   Assert.Equal({"100", "Acme Glass", "7", "1"}, IO.File.ReadAllLines("bin/Database/config.ini"))
+                   vCustName = ""
+                   QuavaRel.My.MyProject.Forms.frmMain.Show()
+                   Assert.Equal("Acme Glass", vCustName)
+                   Assert.Equal(7.0, vNextOrd)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingRegistrationWithoutAnIdEndsTheStart()
+        UI.Run(Sub()
+                   IO.File.Delete("bin/Database/config.ini")
+                   UI.OnDialog(Sub(f) f.Close())
+                   Assert.False(Register())
+               End Sub)
+    End Sub
+End Class

@@ -1,0 +1,122 @@
+Imports System.Collections.Concurrent
+Imports System.Threading
+
+''' <summary>
+''' Runs each test on one thread of its own, as the program's forms live on one thread (their
+''' default instances are per thread), against a database made anew from the schema. While a
+''' test runs, message boxes are read and closed, and any other dialog goes to the test's answer.
+''' </summary>
+Public Module UI
+    Private ReadOnly Work As New BlockingCollection(Of Action)
+    Private ReadOnly Thread_ As Thread = StartThread()
+    Public Messages As New List(Of String)
+    Private Answer As Action(Of Form)
+    Private ReadOnly Answered As New HashSet(Of Form)
+    Private Busy As Boolean
+
+    Private Function StartThread() As Thread
+        Dim t As New Thread(Sub()
+                                For Each job As Action In Work.GetConsumingEnumerable()
+                                    job()
+                                Next
+                            End Sub)
+        t.IsBackground = True
+        t.SetApartmentState(ApartmentState.STA)
+        t.Start()
+        Return t
+    End Function
+
+    Public Sub Run(ByVal test As Action)
+        Dim failure As Exception = Nothing
+        Using finished As New ManualResetEventSlim
+            Work.Add(Sub()
+                         Try
+                             Start()
+                             test()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             Finish()
+                             finished.Set()
+                         End Try
+                     End Sub)
+            finished.Wait()
+        End Using
+        If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
+    End Sub
+
+    Private Ticker As System.Windows.Forms.Timer
+
+    Private Sub Start()
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        Messages.Clear()
+        Answer = Nothing
+        Answered.Clear()
+        If QuavaRel.conn.State = ADODB.ObjectStateEnum.adStateOpen Then QuavaRel.conn.Close()
+        For Each file As String In {"bin/Database/PMS.mdb", "bin/Database/config.ini"}
+            IO.File.Delete(file)
+        Next
+        IO.File.WriteAllLines("bin/Database/config.ini", {"100", "Acme Glass", "1", "1"})
+        MakeDatabase()
+        EstablishConnection()
+        If Ticker Is Nothing Then
+            Ticker = New System.Windows.Forms.Timer With {.Interval = 50}
+            AddHandler Ticker.Tick, AddressOf Ticker_Tick
+        End If
+        Ticker.Start()
+    End Sub
+
+    Private Sub Finish()
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList
+            form.Dispose()
+        Next
+        Ticker.Stop()
+    End Sub
+
+    ''' <summary>Each dialog other than a message box that opens from now on goes to answer.</summary>
+    Public Sub OnDialog(ByVal answer As Action(Of Form))
+        UI.Answer = answer
+    End Sub
+
+    Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each form As Form In Application.OpenForms.Cast(Of Form).ToList
+            If Not form.Visible OrElse Answered.Contains(form) Then Continue For
+            If form.GetType.Name = "MessageBoxForm" Then
+                Answered.Add(form)
+                Messages.Add(CStr(form.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)))
+                form.DialogResult = DialogResult.Yes
+                form.Close()
+            ElseIf form.Modal AndAlso Not Busy AndAlso Answer IsNot Nothing Then
+                Answered.Add(form)
+                Busy = True
+                ' Posted, not called: a timer does not tick again while its own Tick runs.
+                form.BeginInvoke(Sub()
+                                     Try
+                                         Answer(form)
+                                     Finally
+                                         Busy = False
+                                     End Try
+                                 End Sub)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Lets the forms' own timers and messages run until done says so, or 90 s.</summary>
+    Public Sub WaitFor(ByVal done As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(90)
+        While Not done() AndAlso Now < until
+            Application.DoEvents()
+            Thread.Sleep(10)
+        End While
+    End Sub
+
+    ''' <summary>The rows a query gives, each row's fields joined by "|".</summary>
+    Public Function Rows(ByVal sql As String) As List(Of String)
+        Dim rs As New ADODB.Recordset
+        rs.Open(sql, QuavaRel.conn)
+        Dim result As New List(Of String)
+        Dim text As String = rs.GetString(ADODB.StringFormatEnum.adClipString, , "|", vbLf)
+        If text <> "" Then result.AddRange(text.TrimEnd(CChar(vbLf)).Split(CChar(vbLf)))
+        Return result
+    End Function
+End Module
