@@ -13,6 +13,7 @@ Public Module UI
     Private Answer As Action(Of Form)
     Private ReadOnly Answered As New HashSet(Of Form)
     Private Busy As Boolean
+    Private Failure As Exception
 
     Private Function StartThread() As Thread
         Dim t As New Thread(Sub()
@@ -33,6 +34,7 @@ Public Module UI
                          Try
                              Start()
                              test()
+                             If Failure IsNot Nothing Then Throw Failure
                          Catch ex As Exception
                              failure = ex
                          Finally
@@ -50,6 +52,7 @@ Public Module UI
     Private Sub Start()
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         Messages.Clear()
+        Failure = Nothing
         Answer = Nothing
         Answered.Clear()
         If QuavaRel.conn.State = ADODB.ObjectStateEnum.adStateOpen Then QuavaRel.conn.Close()
@@ -79,6 +82,7 @@ Public Module UI
     End Sub
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs)
+        If Environment.GetEnvironmentVariable("UIDEBUG") <> "" Then Console.WriteLine(String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & ":" & f.Visible & ":" & f.Modal)) & " busy=" & Busy)
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not form.Visible OrElse Answered.Contains(form) Then Continue For
             If form.GetType.Name = "MessageBoxForm" Then
@@ -93,6 +97,10 @@ Public Module UI
                 form.BeginInvoke(Sub()
                                      Try
                                          Answer(form)
+                                     Catch ex As Exception
+                                         ' The test fails with it, and the dialog makes way.
+                                         If Failure Is Nothing Then Failure = ex
+                                         form.Close()
                                      Finally
                                          Busy = False
                                      End Try

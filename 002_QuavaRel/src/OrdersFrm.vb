@@ -124,6 +124,8 @@ Public Class OrdersFrm
         If shapenobx1.Value = 0 Then Exit Sub
         InShape = True
         wronge_entry = 1
+        ' Shape1frm reads the number from Text, which the box updates only after this event.
+        shapenobx1.Text = shapenobx1.Value.ToString
         Using dialog As New Shape1frm
             dialog.ShowDialog(Me)
         End Using
