@@ -59,6 +59,7 @@ Public Module UI
         For Each file As String In {"bin/Database/PMS.mdb", "bin/Database/config.ini"}
             IO.File.Delete(file)
         Next
+        IO.Directory.CreateDirectory("bin/DataFiles")
         IO.File.WriteAllLines("bin/Database/config.ini", {"100", "Acme Glass", "1", "1"})
         MakeDatabase()
         EstablishConnection()

@@ -25,10 +25,10 @@ Public Class frmSendFile
             If txtAttach.Text = "" Then
                 vFileName = ""
             Else
-                ' InStrRev gives the 1-based position of the last backslash, which equals the
-                ' 0-based start of the file name. For "C:\a\b.pdf" it returns 5, and Substring(5)
-                ' gives "b.pdf".
-                vFileName = txtAttach.Text.Substring(InStrRev(txtAttach.Text, "\"))
+                ' InStrRev gives the 1-based position of the last path separator, which equals
+                ' the 0-based start of the file name. For "C:\a\b.pdf" it returns 5, and
+                ' Substring(5) gives "b.pdf".
+                vFileName = txtAttach.Text.Substring(InStrRev(txtAttach.Text, IO.Path.DirectorySeparatorChar))
             End If
             txtAttach.SelectionStart = txtAttach.Text.Length
         Catch ex As Exception
@@ -335,7 +335,7 @@ Public Class frmSendFile
     End Sub
 
     Private Sub grdRecords_DblClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdRecords.DblClick
-        ' Column 6 holds the stored file name, which is opened from bin\datafiles with its
+        ' Column 6 holds the stored file name, which is opened from bin\DataFiles with its
         ' associated program.
         If (grdRecords.TextMatrix(grdRecords.RowSel, 6).ToString.Trim <> "") Then
             Try
