@@ -74,7 +74,7 @@ Public Module UI
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList
             form.Dispose()
         Next
-        Ticker.Stop()
+        If Ticker IsNot Nothing Then Ticker.Stop()
     End Sub
 
     ''' <summary>Each dialog other than a message box that opens from now on goes to answer.</summary>
@@ -83,7 +83,6 @@ Public Module UI
     End Sub
 
     Private Sub Ticker_Tick(ByVal sender As Object, ByVal e As EventArgs)
-        If Environment.GetEnvironmentVariable("UIDEBUG") <> "" Then Console.WriteLine(String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & ":" & f.Visible & ":" & f.Modal)) & " busy=" & Busy)
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not form.Visible OrElse Answered.Contains(form) Then Continue For
             If form.GetType.Name = "MessageBoxForm" Then

@@ -73,7 +73,7 @@ Public Class frmSendFile
         ' MinDate is set before Value so that the default date is never below the allowed range.
         dtpReqBy.MinDate = Date.Today
         dtpReqBy.Value = GetNextWorkingDate(2)
-        dtpReqBy.Text = dtpReqBy.Value
+        dtpReqBy.Text = Format(dtpReqBy.Value, dtpReqBy.CustomFormat)
         txtAttach.Text = ""
         txtCustRef.Text = ""
         txtDescr.Text = ""
