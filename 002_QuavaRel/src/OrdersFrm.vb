@@ -133,6 +133,12 @@ Public Class OrdersFrm
         If Val(shapenobx1.Text) = 0 Then shapenobx1.Value = 0
     End Sub
 
+    ' A number typed into the box counts once the box is left: reading Value commits it.
+    Private Sub shapenobx1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles shapenobx1.Leave
+        Dim typed As Decimal = Math.Min(Math.Max(CDec(Val(shapenobx1.Text)), shapenobx1.Minimum), shapenobx1.Maximum)
+        If shapenobx1.Value <> typed Then shapenobx1.Value = typed
+    End Sub
+
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim shape As Integer = CInt(Val(shapenobx1.Text))
         Dim strMessage As String = ""
