@@ -347,6 +347,8 @@ Public Class frmSendFile
 
                 proci.FileName = IO.Path.Combine(Application.StartupPath, "bin", "DataFiles", grdRecords.TextMatrix(grdRecords.RowSel, 6).ToString)
                 proci.UseShellExecute = True
+                ' Mono's shell execute starts only programs; there xdg-open opens the file.
+                If Environment.OSVersion.Platform = PlatformID.Unix Then proci.Arguments = """" & proci.FileName & """" : proci.FileName = "xdg-open"
 
                 proc.StartInfo = proci
                 proc.Start()
