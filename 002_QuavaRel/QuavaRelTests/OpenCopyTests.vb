@@ -1,10 +1,6 @@
 Imports Xunit
 
 Public Class OpenCopyTests
-    Private Shared Function Forms() As QuavaRel.My.MyProject.MyForms
-        Return QuavaRel.My.MyProject.Forms
-    End Function
-
     ' Saved orders 1 (three lines) and 2 (two lines); line n of order c has glass "Gn/c".
     Private Shared Sub TwoOrders()
         For code As Integer = 1 To 2
@@ -58,9 +54,7 @@ Public Class OpenCopyTests
     Public Sub OpenOrderDialogAddsExactlyTheCheckedLines()
         UI.Run(Sub()
                    TwoOrders()
-                   Forms.frmMain.Show()
-                   Forms.frmMain.ToolStripButton1.PerformClick()
-                   Dim o As OrdersFrm = Forms.OrdersFrm
+                   Dim o As OrdersFrm = NewOrderScreen()
                    UI.OnDialog(Sub(f)
                                    Dim d As Dialog2 = CType(f, Dialog2)
                                    d.TreeView1.Nodes("1").Nodes(0).Checked = True

@@ -23,9 +23,9 @@ Public Class SearchTests
                    Assert.False(IsExist("Master", "OrderText='12'"))
                    Assert.Equal({"10", "9,10", ""}, {FindField("Master", "OrderText", "Code=2"), FindField("Master", "OrderText", "Code<3"), FindField("Master", "OrderText", "Code>3")})
 
-                   QuavaRel.My.MyProject.Forms.frmMain.Show()
-                   QuavaRel.My.MyProject.Forms.frmMain.ToolStripButton2.PerformClick()
-                   Dim s As frmSearch = QuavaRel.My.MyProject.Forms.frmSearch
+                   Forms.frmMain.Show()
+                   Forms.frmMain.ToolStripButton2.PerformClick()
+                   Dim s As frmSearch = Forms.frmSearch
                    Assert.Equal({"11", "10", "9"}, Listed(s))
                    s.txtCustRef.Text = "alp"
                    Assert.Equal({"11", "9"}, Listed(s))

@@ -6,7 +6,6 @@ Public Class StartTests
         UI.Run(Sub()
                    IO.File.Delete("bin/Database/config.ini")
                    Assert.False(ReadRegMasterValues())
-                   Dim clicks As Integer = 0
                    UI.OnDialog(Sub(f)
                                    Dim reg As RegisterFrm = CType(f, RegisterFrm)
                                    reg.btnOk.PerformClick()
@@ -19,7 +18,7 @@ Public Class StartTests
                    Assert.Equal({"Customer ID can not be Blank"}, UI.Messages)
                    Assert.Equal({"100", "Acme Glass", "7", "1"}, IO.File.ReadAllLines("bin/Database/config.ini"))
                    vCustName = ""
-                   QuavaRel.My.MyProject.Forms.frmMain.Show()
+                   Forms.frmMain.Show()
                    Assert.Equal("Acme Glass", vCustName)
                    Assert.Equal(7.0, vNextOrd)
                End Sub)

@@ -77,6 +77,18 @@ Public Module UI
         If Ticker IsNot Nothing Then Ticker.Stop()
     End Sub
 
+    ''' <summary>The program's default form instances, those of this thread.</summary>
+    Friend Function Forms() As QuavaRel.My.MyProject.MyForms
+        Return QuavaRel.My.MyProject.Forms
+    End Function
+
+    ''' <summary>The order screen, opened with the main window's New Order.</summary>
+    Public Function NewOrderScreen() As OrdersFrm
+        Forms.frmMain.Show()
+        Forms.frmMain.ToolStripButton1.PerformClick()
+        Return Forms.OrdersFrm
+    End Function
+
     ''' <summary>Each dialog other than a message box that opens from now on goes to answer.</summary>
     Public Sub OnDialog(ByVal answer As Action(Of Form))
         UI.Answer = answer
