@@ -71,6 +71,11 @@ Public Module UI
     End Sub
 
     Private Sub Finish()
+        ' A dialog kept for later (Module2's RF) would otherwise leave its owner of this test to
+        ' its finalizer, which Mono runs at exit against forms that are gone.
+        For Each form As Form In Answered
+            If Not form.IsDisposed Then form.Owner = Nothing
+        Next
         For Each form As Form In Application.OpenForms.Cast(Of Form).ToList
             form.Dispose()
         Next
