@@ -10,12 +10,14 @@ Public Class StartTests
                                    Dim reg As RegisterFrm = CType(f, RegisterFrm)
                                    reg.btnOk.PerformClick()
                                    reg.CustIDtxt.Text = "100"
+                                   reg.btnOk.PerformClick()
+                                   Assert.True(reg.Visible)
                                    reg.strCustomername.Text = "Acme Glass"
                                    reg.OrderNum.Value = 7
                                    reg.btnOk.PerformClick()
                                End Sub)
                    Assert.True(Register())
-                   Assert.Equal({"Customer ID can not be Blank"}, UI.Messages)
+                   Assert.Equal({"Customer ID can not be Blank", "Details Missing"}, UI.Messages)
                    Assert.Equal({"100", "Acme Glass", "7", "1"}, IO.File.ReadAllLines("bin/Database/config.ini"))
                    vCustName = ""
                    Forms.frmMain.Show()

@@ -111,7 +111,7 @@ Public Class Dialog2
                     Next j
 
                 Else
-                    Label1.Visible = True
+                    Label1.Visible = (TreeView1.Nodes.Count = 0)
                 End If
                 rsM.MoveNext()
 
@@ -119,6 +119,8 @@ Public Class Dialog2
         Else
 
         End If
+        rsM.Close()
+        rsDt.Close()
 
     End Sub
 

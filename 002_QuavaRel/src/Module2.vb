@@ -105,6 +105,7 @@ Module Module2
                     MaxCode = CLng(Val(.Fields(0).Value.ToString & "") + 1)
                 End If
             End If
+            .Close()
         End With
     End Function
     Public Function IsExist(ByVal TableName As String, Optional ByVal Criteria As String = "") As Boolean
@@ -118,6 +119,7 @@ Module Module2
             Else
                 IsExist = True
             End If
+            .Close()
         End With
     End Function
 
@@ -142,6 +144,7 @@ Module Module2
             Else
                 FindField = ""
             End If
+            .Close()
         End With
     End Function
 

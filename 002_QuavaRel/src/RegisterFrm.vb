@@ -13,13 +13,11 @@ Public Class RegisterFrm
                 str.WriteLine(OrderNum.Text)
                 str.WriteLine(utorder.Text)
                 str.Close()
+                Me.Hide()
             Else
                 MsgBox("Details Missing", MsgBoxStyle.Critical, "Registration")
             End If
 
-            ' Hides whenever the ID is filled, even if the name was missing and nothing was
-            ' written.
-            Me.Hide()
         Else
             MsgBox("Customer ID can not be Blank", MsgBoxStyle.Critical, "Registration")
         End If

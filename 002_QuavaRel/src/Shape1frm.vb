@@ -32,6 +32,14 @@ Public Class Shape1frm
     End Sub
 
     ''' <summary>
+    ''' Load reads the shape picture anew on each opening, so the one shown is released at close.
+    ''' </summary>
+    Private Sub Shape1frm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        shape1.Image = Nothing
+        If img IsNot Nothing Then img.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Hides every size box and label when focus leaves the form. shape_name makes the needed ones
     ''' visible again on the next Load.
     ''' </summary>
@@ -113,7 +121,7 @@ Public Class Shape1frm
         Else
             ' Sizes must be read before the dispatch below, because every SHAPEn_DATA compares the
             ' shared fields, not the text boxes.
-            RESAT_DATA()
+            If Not RESAT_DATA() Then Exit Sub
             ' At most one branch matches a given shapenm. Numbers with no branch here write
             ' nothing back and leave the dialog open: 0, 30 to 32, 35, 36, 39, and anything below
             ' 1 or above 63.
@@ -290,8 +298,8 @@ Public Class Shape1frm
             End If
         End If
 
-        ' Runs on every OK press, after a message or after a successful close, and moves focus to
-        ' the next visible box.
+        ' Runs on every OK press whose sizes are numbers, after a message or after a successful
+        ' close, and moves focus to the next visible box.
         new_order_no()
     End Sub
 
@@ -299,11 +307,10 @@ Public Class Shape1frm
     ''' Turns each visible box into an Integer and sets every hidden size to 0, so the shape checks
     ''' treat unused sizes as zero. The text goes through Visual Basic's implicit String-to-Integer
     ''' conversion. "12.5" becomes 12 and "13.5" becomes 14, because halves round to even. Text such
-    ''' as "12a" throws InvalidCastException, and a number beyond Integer range throws
-    ''' OverflowException.
+    ''' as "12a", or a number beyond Integer range, is reported and gives False.
     ''' </summary>
     Function RESAT_DATA() As Boolean
-
+        Try
         If (htxt.Visible) Then
             height0 = htxt.Text.Trim.ToString
         Else
@@ -361,7 +368,11 @@ Public Class Shape1frm
         Else
             lenght2 = 0
         End If
- 
+        Catch ex As Exception
+            MsgBox("please enter a valid size", , )
+            Return False
+        End Try
+        Return True
     End Function
 
     ''' <summary>
@@ -1814,11 +1825,10 @@ Public Class Shape1frm
         Dim keyvalue As Char
         keyvalue = e.KeyChar
         ' Setting KeyChar to Chr(0) swallows the "+" so it never lands in a size box, then OK is
-        ' clicked. The message box after it shows whether or not OK closed the dialog.
+        ' clicked.
         If keyvalue = "+" Then
             e.KeyChar = Chr(0)
             OKbtn.PerformClick()
-            MsgBox("magan", , )
         ElseIf e.KeyChar = Chr(13) Then
             Me.ProcessTabKey(True)
             TAB(1)

@@ -45,22 +45,23 @@ Imports System.Net
 		Dim szMessageText As String
 		Dim nReturn As Integer
 		Dim dwInternetError As Integer
-		szErrorText = ""
+		szErrorText = Space(256)
         ' WinINet error codes are looked up in wininet.dll, not in the system message table.
         nReturn = FormatMessage(FORMAT_MESSAGE_FROM_HMODULE, GetModuleHandle("wininet.dll"), dwError, 0, szErrorText, 256, 0)
-		szMessageText = szFunc & " error code: " & CStr(dwError) & " Message:m " & szErrorText
+		szMessageText = szFunc & " error code: " & CStr(dwError) & " Message:m " & Microsoft.VisualBasic.Left(szErrorText, nReturn)
 		Debug.Print(szMessageText)
 		MsgBox(szMessageText, MsgBoxStyle.OkOnly, "SimpleFtp")
 		' For this code the server's own reply text is fetched as well.
 		If dwError = ERROR_INTERNET_EXTENDED_ERROR Then
 			dwBuffLength = 2048
+			szErrorText = Space(dwBuffLength)
 			nReturn = CInt(InternetGetLastResponseInfo(dwInternetError, szErrorText, dwBuffLength))
-			Debug.Print(szErrorText)
+			Debug.Print(Microsoft.VisualBasic.Left(szErrorText, dwBuffLength))
 		End If
 		
 	End Sub
 	
-	Private Sub Form_Uload()
+	Private Sub Form_Uload() Handles Me.FormClosed
 		InternetCloseHandle(hOpen)
 	End Sub
 Public Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -139,6 +140,8 @@ Public Function UploadFile(ByVal _FileName As String, ByVal _UploadPath As Strin
 
         Return True
     Catch ex As Exception
+        BinaryReader.Close()
+        myFtp.Abort()
         Return False
     End Try
 

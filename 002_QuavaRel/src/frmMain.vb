@@ -59,7 +59,7 @@ Public Class frmMain
         rdr.Close()
         ' Splitting on LF and stripping CR reads both CRLF and LF files.
         Dim strLocalConfig() As String = Split(textString, vbLf)
-        If strLocalConfig.Length > 1 Then
+        If strLocalConfig.Length > 3 Then
             vCustID = strLocalConfig(0).Replace(vbCr, "")
             vCustName = strLocalConfig(1).Replace(vbCr, "")
             vNextOrd = strLocalConfig(2).Replace(vbCr, "")

@@ -28,6 +28,7 @@ Public Class frmSearch
                     .MoveNext()
                 End While
             End If
+            .Close()
         End With
     End Sub
 
@@ -190,6 +191,7 @@ Public Class frmSearch
                     Call GridInit(1, 8)
                     Me.lblMsg.Visible = True
                     Me.grd.Enabled = False
+                    .Close()
                     Exit Sub
                 Else
                     Me.lblMsg.Text = ""
@@ -216,6 +218,7 @@ Public Class frmSearch
                 .Close()
             End With
         Catch
+            If RsTmp.State = 1 Then RsTmp.Close()
             Me.lblMsg.Text = "Unable to open selected order."
         End Try
     End Sub

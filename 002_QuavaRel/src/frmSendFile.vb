@@ -14,11 +14,12 @@ Public Class frmSendFile
 
     Private Sub btnAddFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddFile.Click
         Try
-            ' The dialog starts in the tz_pro folder of the highest-numbered FILE order. If no
-            ' FILE row has tz_pro set, it starts in the application folder.
+            ' The dialog starts in the folder of the stored copy named in tz_pro of the
+            ' highest-numbered FILE order. If no FILE row has tz_pro set, it starts in the
+            ' application folder.
             Dim str As String = FindField("Master", "Top 1 tz_pro", " Grp_Code='FILE' and tz_pro<>'' order by Val(OrderText) desc")
 
-            dlgOpn.InitialDirectory = IIf(str = "", Application.StartupPath, str)
+            dlgOpn.InitialDirectory = IIf(str = "", Application.StartupPath, IO.Path.GetDirectoryName(IO.Path.Combine(Application.StartupPath, "bin", "DataFiles", str)))
             dlgOpn.FileName = ""
             Me.dlgOpn.ShowDialog()
             txtAttach.Text = dlgOpn.FileName.ToString
@@ -167,6 +168,8 @@ Public Class frmSendFile
 
             ' A row is inserted only when this order number is not yet in Master. Otherwise the
             ' function returns True without writing, so Send after Save does not add a second row.
+            ' The row is kept only once the config and the stored copy are written too.
+            conn.BeginTrans()
             If (Not IsExist("Master", "OrderText='" & txtOrder.Text.Trim & "'")) Then
                 Dim Code As String = MaxCode("Master", "Code", "")
                 Dim strqry As String = "insert into Master(Code,OrderText,OrderOR,bestell_dat,bestell_nr,liefer_term,kunr,Grp_Code,tz_pro,kopf_projekt,kopf_sach) " & _
@@ -182,7 +185,7 @@ Public Class frmSendFile
                 sr.Close()
 
                 Dim parts() As String = Split(ur, vbLf)
-                If parts.Length > 1 Then
+                If parts.Length > 3 Then
                     strCust = parts(0).Replace(vbCr, "")
                     strcustomername = parts(1).Replace(vbCr, "")
                     nOrder = parts(2).Replace(vbCr, "")
@@ -190,13 +193,13 @@ Public Class frmSendFile
                 End If
 
                 ' config.ini is rewritten as four lines: customer id, customer name, the next
-                ' order number, and the fourth value read above plus one. The fourth line must
-                ' hold numeric text for the conversion below.
+                ' order number, and the fourth value read above plus one (Val, so a missing or
+                ' non-numeric value counts as 0).
                 Dim ut As New StreamWriter(My.Application.Info.DirectoryPath & "\bin\Database\config.ini")
                 ut.WriteLine(vCustID)
                 ut.WriteLine(Module2.vCustName)
                 ut.WriteLine(Val(txtOrder.Text.Trim) + 1)
-                ut.WriteLine(CType(utorder.ToString(), Double) + 1)
+                ut.WriteLine(Val(utorder) + 1)
                 ut.Close()
 
                 ' The stored copy is named as the order number followed by the file name, the same
@@ -207,9 +210,12 @@ Public Class frmSendFile
                 End If
 
             End If
+            conn.CommitTrans()
 
             Return True
         Catch ex As Exception
+            conn.RollbackTrans()
+            MsgBox(ex.Message)
             Return False
         End Try
     End Function
@@ -291,6 +297,7 @@ Public Class frmSendFile
             End If
 
             Smtp_Server.Send(message)
+            message.Dispose()
             If (txtAttach.Text.Trim <> "") Then
                 FileNmAdd = Nothing
             End If

@@ -78,11 +78,12 @@ Public Class frmUpdate
                     End If
                 End If
             Next
-            conn.CommitTrans()
+            ' "Start" is set only right after BeginTrans, so only then is there a transaction.
+            If Me.ProgressBar1.Tag.ToString = "Start" Then conn.CommitTrans()
             Me.ProgressBar1.Tag = "End"
             Me.ProgressBar1.Tag = 8
         Catch ex As Exception
-            conn.RollbackTrans()
+            If Me.ProgressBar1.Tag.ToString = "Start" Then conn.RollbackTrans()
             Me.ProgressBar1.Tag = "End"
             Me.Timer1.Enabled = False
             Me.ProgressBar1.Visible = False
