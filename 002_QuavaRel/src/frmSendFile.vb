@@ -304,6 +304,7 @@ Public Class frmSendFile
             Return True
 
         Catch ex As Exception
+            If FileNmAdd IsNot Nothing Then FileNmAdd.Dispose()
             Return False
         End Try
     End Function
