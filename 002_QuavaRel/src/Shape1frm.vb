@@ -7,7 +7,7 @@ Public Class Shape1frm
     ''' </summary>
     Private Shared lenght, height0, height1, height2, lenght1, rad, rad1, rad2, rad3, lenght2, shapenm As Integer
 
-    Private Sub Shape1frm_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+    Private Sub Shape1frm_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
     End Sub
 
     ''' <summary>
@@ -70,9 +70,8 @@ Public Class Shape1frm
     ''' ProcessTabKey(True) moves focus to the next control in TabIndex order, skipping hidden
     ''' boxes. Callers ignore the Boolean result, which stays at its default False.
     ''' </summary>
-    Function new_order_no() As Boolean
+    Function next_box() As Boolean
         Me.ProcessTabKey(True)
-        TAB(1)
 
     End Function
     
@@ -81,7 +80,7 @@ Public Class Shape1frm
     ''' number or re-enable the order screen's boxes.
     ''' </summary>
     Private Sub tabbtn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tabbtn.Click
-        new_order_no()
+        next_box()
     End Sub
 
     ''' <summary>
@@ -300,7 +299,7 @@ Public Class Shape1frm
 
         ' Runs on every OK press whose sizes are numbers, after a message or after a successful
         ' close, and moves focus to the next visible box.
-        new_order_no()
+        next_box()
     End Sub
 
     ''' <summary>
@@ -1820,28 +1819,27 @@ Public Class Shape1frm
     End Function
 
     '******************************************
-    Private Sub max_mad(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub Shape1frm_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         ' KeyPreview is on, so this sees each key before the focused box does.
         Dim keyvalue As Char
         keyvalue = e.KeyChar
-        ' Setting KeyChar to Chr(0) swallows the "+" so it never lands in a size box, then OK is
+        ' Setting KeyChar to NullChar swallows the "+" so it never lands in a size box, then OK is
         ' clicked.
         If keyvalue = "+" Then
-            e.KeyChar = Chr(0)
+            e.KeyChar = ControlChars.NullChar
             OKbtn.PerformClick()
-        ElseIf e.KeyChar = Chr(13) Then
+        ElseIf e.KeyChar = ControlChars.Cr Then
             Me.ProcessTabKey(True)
-            TAB(1)
         End If
 
     End Sub
     '******************************************
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CANCEL.Click
+    Private Sub CANCEL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CANCEL.Click
         ' Also reached by Esc, since this button is the form's CancelButton. Resets the shape
         ' number on the order screen to 0 and re-enables its width and length boxes. The sizes
         ' already on the order screen are left as they were.
-        new_order_no()
+        next_box()
         OrdersFrm.shapenobx1.ResetText()
         OrdersFrm.shapenobx1.Value = 0
         OrdersFrm.WidthTxt.Enabled = True

@@ -30,7 +30,7 @@ Imports System.Net
 		
 	End Sub
 	
-    Public Sub Command33()
+    Public Sub ShowConnected()
         ' A failure to set the status text is ignored so loading goes on.
         Try
             OrdersFrm.labelStatus.Text = "Connected! to server"
@@ -61,10 +61,10 @@ Imports System.Net
 		
 	End Sub
 	
-	Private Sub Form_Uload() Handles Me.FormClosed
+	Private Sub filetrf_FormClosed() Handles Me.FormClosed
 		InternetCloseHandle(hOpen)
 	End Sub
-Public Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+Public Sub filetrf_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
 	hOpen = InternetOpen("My VB Test", 0, vbNullString, vbNullString, 0)
 	
@@ -76,7 +76,7 @@ Public Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As Sys
 	dwType = 1
 	dwSeman = 0
 	hConnection = 0
-	Command33()
+	ShowConnected()
 	' The form closes itself straight after loading.
 	butClose1()
 End Sub
@@ -95,7 +95,7 @@ End Sub
 
 Public Function UploadFile(ByVal _FileName As String, ByVal _UploadPath As String, ByVal _FTPUser As String, ByVal _FTPPass As String) As Boolean
     Dim myFtp As FtpWebRequest
-    Dim BinaryReader As FileStream
+    Dim LocalFile As FileStream
     Dim FileContents() As Byte
     Dim FileInfo As New System.IO.FileInfo(_FileName)
 
@@ -120,27 +120,27 @@ Public Function UploadFile(ByVal _FileName As String, ByVal _UploadPath As Strin
 
     ReDim FileContents(BufferLength - 1)
 
-    BinaryReader = FileInfo.OpenRead()
+    LocalFile = FileInfo.OpenRead()
 
     Try
         Dim FtpStream As Stream = myFtp.GetRequestStream()
-        Dim ByteCount As Integer = BinaryReader.Read(FileContents, 0, BufferLength)
+        Dim ByteCount As Integer = LocalFile.Read(FileContents, 0, BufferLength)
 
         ' Read returns 0 only at end of file. For example, a 5000-byte file is sent as 2048, 2048
         ' and 904 bytes.
         Do While ByteCount <> 0
             FtpStream.Write(FileContents, 0, ByteCount)
-            ByteCount = BinaryReader.Read(FileContents, 0, BufferLength)
+            ByteCount = LocalFile.Read(FileContents, 0, BufferLength)
         Loop
 
         FtpStream.Close()
         FtpStream.Dispose()
-        BinaryReader.Close()
-        BinaryReader.Dispose()
+        LocalFile.Close()
+        LocalFile.Dispose()
 
         Return True
     Catch ex As Exception
-        BinaryReader.Close()
+        LocalFile.Close()
         myFtp.Abort()
         Return False
     End Try

@@ -3,7 +3,7 @@ Public Class frmMain
     ''' <summary>
     ''' The arguments are optional so this can be called directly as well as from the button.
     ''' </summary>
-    Public Sub ToolStripButton1_Click_2(Optional ByVal sender As System.Object = Nothing, Optional ByVal e As System.EventArgs = Nothing) Handles ToolStripButton1.Click
+    Public Sub ToolStripButton1_Click(Optional ByVal sender As System.Object = Nothing, Optional ByVal e As System.EventArgs = Nothing) Handles ToolStripButton1.Click
         Try
             If CloseAllForms() Then
                 OrdersFrm.MdiParent = Me

@@ -269,7 +269,7 @@ Public Class frmSearch
         End If
 
         ' The main window is called before this form closes, while the grid values are still set.
-        frmMain.ToolStripButton1_Click_2(Nothing, Nothing)
+        frmMain.ToolStripButton1_Click(Nothing, Nothing)
         Me.Close()
 
     End Sub
@@ -282,7 +282,7 @@ Public Class frmSearch
 
         OrdersFrm.strAddOrders = Me.grd.TextMatrix(Me.grd.RowSel, 7).ToString & "#*"
         OrdersFrm.strOrderStat = 1
-        frmMain.ToolStripButton1_Click_2(Nothing, Nothing)
+        frmMain.ToolStripButton1_Click(Nothing, Nothing)
         Me.Close()
 
     End Sub
