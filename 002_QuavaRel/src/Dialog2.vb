@@ -88,7 +88,7 @@ Public Class Dialog2
                         myTreeNode.Name = (CStr(rsDt.Fields("LineNo").Value.ToString) & ";" & rsM.Fields("Code").Value.ToString)
                         ' PadLeft only pads, never cuts, so a value longer than its width shifts
                         ' the later columns.
-                        Dim str = rsDt.Fields("Fld1").Value.ToString.PadLeft(10) & " - " & _
+                        Dim lineText = rsDt.Fields("Fld1").Value.ToString.PadLeft(10) & " - " & _
                         rsDt.Fields("Fld3").Value.ToString.PadLeft(5) & " - " & _
                         rsDt.Fields("Fld5").Value.ToString.PadLeft(20) & " - " & _
                         rsDt.Fields("Fld6").Value.ToString.PadLeft(20) & " - " & _
@@ -102,7 +102,7 @@ Public Class Dialog2
                         rsDt.Fields("Fld14").Value.ToString.PadLeft(10) & " - " & _
                         rsDt.Fields("Fld15").Value.ToString.PadLeft(5)
 
-                        myTreeNode.Text = CStr(str)
+                        myTreeNode.Text = lineText
 
                         TreeView1.Nodes((rsM.Fields("Code").Value.ToString)).Nodes.Add(myTreeNode)
                         rsDt.MoveNext()
@@ -144,16 +144,16 @@ Public Class Dialog2
 
     Private Function UnselectAll(ByVal nodeName As String) As Boolean
         Dim node As TreeNode
-        Dim b As TreeNode
+        Dim child As TreeNode
 
         For Each node In TreeView1.Nodes
 
             If node.Parent() Is Nothing Then
-                For Each b In node.Nodes
+                For Each child In node.Nodes
                     ' Child names hold ";" and never equal a parent name, so the check that
                     ' matters is node.Name; it keeps the chosen order's lines.
-                    If Not (b.Name = nodeName Or node.Name = nodeName) Then
-                        b.Checked = 0
+                    If Not (child.Name = nodeName Or node.Name = nodeName) Then
+                        child.Checked = 0
                     End If
                 Next
             End If
@@ -167,19 +167,19 @@ Public Class Dialog2
 
     Private Function GetSelectedNodes() As String
         Dim node As TreeNode
-        Dim b As TreeNode
+        Dim child As TreeNode
         Dim nodesPath As String = ""
         For Each node In TreeView1.Nodes
 
-            For Each b In node.Nodes
+            For Each child In node.Nodes
 
-                If b.Checked Then
+                If child.Checked Then
                     If (nodesPath = "") Then
                         ' The code comes from the first checked line only, which is enough because
                         ' UnselectAll keeps checks inside one order.
-                        nodesPath = (b.Parent.Name.ToString() & "#" & Val(Mid(b.Name.ToString(), 1, InStr(b.Name.ToString(), ";") - 1)))
+                        nodesPath = (child.Parent.Name.ToString() & "#" & Val(Mid(child.Name.ToString(), 1, InStr(child.Name.ToString(), ";") - 1)))
                     Else
-                        nodesPath = (nodesPath & "," & Val(Mid(b.Name.ToString(), 1, InStr(b.Name.ToString(), ";") - 1)))
+                        nodesPath = (nodesPath & "," & Val(Mid(child.Name.ToString(), 1, InStr(child.Name.ToString(), ";") - 1)))
                     End If
                 End If
             Next

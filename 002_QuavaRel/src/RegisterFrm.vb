@@ -7,12 +7,12 @@ Public Class RegisterFrm
 
                 ' Writes the four lines in the order ReadRegMasterValues reads them back,
                 ' replacing any earlier file.
-                Dim str As New System.IO.StreamWriter(Environment.CurrentDirectory & "\bin\Database\config.ini")
-                str.WriteLine(CustIDtxt.Text)
-                str.WriteLine(strCustomername.Text)
-                str.WriteLine(OrderNum.Text)
-                str.WriteLine(utorder.Text)
-                str.Close()
+                Dim writer As New System.IO.StreamWriter(Environment.CurrentDirectory & "\bin\Database\config.ini")
+                writer.WriteLine(CustIDtxt.Text)
+                writer.WriteLine(strCustomername.Text)
+                writer.WriteLine(OrderNum.Text)
+                writer.WriteLine(utorder.Text)
+                writer.Close()
                 Me.Hide()
             Else
                 MsgBox("Details Missing", MsgBoxStyle.Critical, "Registration")

@@ -4,7 +4,7 @@ Imports system.io
 Public Class frmSendFile
 
     Dim i As Integer
-    Dim FileNmAdd
+    Dim FileAttachment
     Dim vFileName As String
     Dim orderor As Integer
     Dim utorder
@@ -179,12 +179,12 @@ Public Class frmSendFile
 
                 conn.Execute(strqry)
 
-                Dim ur As String
+                Dim configText As String
                 Dim sr As New StreamReader(My.Application.Info.DirectoryPath & "\bin\Database\config.ini")
-                ur = sr.ReadToEnd
+                configText = sr.ReadToEnd
                 sr.Close()
 
-                Dim parts() As String = Split(ur, vbLf)
+                Dim parts() As String = Split(configText, vbLf)
                 If parts.Length > 3 Then
                     strCust = parts(0).Replace(vbCr, "")
                     strcustomername = parts(1).Replace(vbCr, "")
@@ -195,12 +195,12 @@ Public Class frmSendFile
                 ' config.ini is rewritten as four lines: customer id, customer name, the next
                 ' order number, and the fourth value read above plus one (Val, so a missing or
                 ' non-numeric value counts as 0).
-                Dim ut As New StreamWriter(My.Application.Info.DirectoryPath & "\bin\Database\config.ini")
-                ut.WriteLine(vCustID)
-                ut.WriteLine(Module2.vCustName)
-                ut.WriteLine(Val(txtOrder.Text.Trim) + 1)
-                ut.WriteLine(Val(utorder) + 1)
-                ut.Close()
+                Dim configWriter As New StreamWriter(My.Application.Info.DirectoryPath & "\bin\Database\config.ini")
+                configWriter.WriteLine(vCustID)
+                configWriter.WriteLine(Module2.vCustName)
+                configWriter.WriteLine(Val(txtOrder.Text.Trim) + 1)
+                configWriter.WriteLine(Val(utorder) + 1)
+                configWriter.Close()
 
                 ' The stored copy is named as the order number followed by the file name, the same
                 ' text written to tz_pro. Order "57" with "b.pdf" becomes "57b.pdf", which is what
@@ -291,20 +291,20 @@ Public Class frmSendFile
 
             Dim Attach As Boolean = False
             If (txtAttach.Text.Trim <> "") Then
-                FileNmAdd = New System.Net.Mail.Attachment(txtAttach.Text)
-                message.Attachments.Add(FileNmAdd)
+                FileAttachment = New System.Net.Mail.Attachment(txtAttach.Text)
+                message.Attachments.Add(FileAttachment)
                 Attach = True
             End If
 
             Smtp_Server.Send(message)
             message.Dispose()
             If (txtAttach.Text.Trim <> "") Then
-                FileNmAdd = Nothing
+                FileAttachment = Nothing
             End If
             Return True
 
         Catch ex As Exception
-            If FileNmAdd IsNot Nothing Then FileNmAdd.Dispose()
+            If FileAttachment IsNot Nothing Then FileAttachment.Dispose()
             Return False
         End Try
     End Function

@@ -15,8 +15,8 @@ Public Class frmUpdate
 
 
     Private Sub cmdUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUpdate.Click
-        Dim Strtext, strarray(), strline(), tstr As String
-        Dim strReplace As Long, i, j As Integer
+        Dim strtext, strarray(), strline(), dataText As String
+        Dim dataLength As Long, i, j As Integer
         Dim strSQL As String
         Me.WebBrowser1.Refresh()
         strtext = Me.WebBrowser1.DocumentText.ToString
@@ -38,13 +38,13 @@ Public Class frmUpdate
             Me.Label1.Tag = Me.Label1.Text
             Me.Label1.Text = "Updating Data.........." & vbCrLf & "Please wait....!"
 
-            ' j is the first position after the start marker, and strReplace is the length up
+            ' j is the first position after the start marker, and dataLength is the length up
             ' to the end marker. If the end marker is missing, the length is negative, Mid
             ' throws and the Catch path runs.
             j = InStr(UCase(strtext), UCase("OnLineDataStart")) + Len("OnLineDataStart")
-            strReplace = InStr(UCase(strtext), UCase("OnLineDataEnd")) - j
-            tstr = Trim(Mid(strtext, j, strReplace))
-            strarray = Split(tstr, vbCr)
+            dataLength = InStr(UCase(strtext), UCase("OnLineDataEnd")) - j
+            dataText = Trim(Mid(strtext, j, dataLength))
+            strarray = Split(dataText, vbCr)
             Me.Timer1.Enabled = True
             Me.ProgressBar1.Visible = True
             If LBound(strarray) < UBound(strarray) Then
