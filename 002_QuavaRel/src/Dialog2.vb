@@ -73,7 +73,7 @@ Public Class Dialog2
                 ' subset of the previous filter.
                 rsDt.Filter = 0
                 ' Val turns Code into a number, so a non-numeric Code filters on 0.
-                rsDt.Filter = "Code=" & Val(CStr(rsM.Fields("Code").Value.ToString) & "")
+                rsDt.Filter = "Code=" & Val(rsM.Fields("Code").Value.ToString & "")
 
                 If rsDt.RecordCount > 0 Then
                     Label1.Visible = False
@@ -85,7 +85,7 @@ Public Class Dialog2
 
                         ' The name is "LineNo;Code", for example "3;15". GetSelectedNodes reads
                         ' the part before ";".
-                        myTreeNode.Name = (CStr(rsDt.Fields("LineNo").Value.ToString) & ";" & rsM.Fields("Code").Value.ToString)
+                        myTreeNode.Name = (rsDt.Fields("LineNo").Value.ToString & ";" & rsM.Fields("Code").Value.ToString)
                         ' PadLeft only pads, never cuts, so a value longer than its width shifts
                         ' the later columns.
                         Dim lineText = rsDt.Fields("Fld1").Value.ToString.PadLeft(10) & " - " & _
@@ -106,7 +106,6 @@ Public Class Dialog2
 
                         TreeView1.Nodes((rsM.Fields("Code").Value.ToString)).Nodes.Add(myTreeNode)
                         rsDt.MoveNext()
-                        myTreeNode.Clone()
 
                     Next j
 
@@ -133,7 +132,7 @@ Public Class Dialog2
             If (e.Node.Parent() Is Nothing) Then
                 UnselectAll(e.Node.Name)
             Else
-                UnselectAll(e.Node.Parent().Name.ToString())
+                UnselectAll(e.Node.Parent().Name)
             End If
         End If
 
@@ -177,9 +176,9 @@ Public Class Dialog2
                     If (nodesPath = "") Then
                         ' The code comes from the first checked line only, which is enough because
                         ' UnselectAll keeps checks inside one order.
-                        nodesPath = (child.Parent.Name.ToString() & "#" & Val(Mid(child.Name.ToString(), 1, InStr(child.Name.ToString(), ";") - 1)))
+                        nodesPath = (child.Parent.Name & "#" & Val(Mid(child.Name, 1, InStr(child.Name, ";") - 1)))
                     Else
-                        nodesPath = (nodesPath & "," & Val(Mid(child.Name.ToString(), 1, InStr(child.Name.ToString(), ";") - 1)))
+                        nodesPath = (nodesPath & "," & Val(Mid(child.Name, 1, InStr(child.Name, ";") - 1)))
                     End If
                 End If
             Next

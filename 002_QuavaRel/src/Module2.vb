@@ -10,7 +10,6 @@ Imports QuavaRel.BusinessQuavaRel
 Imports System.IO
 Module Module2
 
-    Private vobj As Object
     Public vCustID, vNextOrd As Double
     Public vCustName As String
     Public vOrder As Double
@@ -33,7 +32,6 @@ Module Module2
             ' CRLF or LF endings.
             parts = Split(AllData, vbLf)
             If parts.Length > 1 Then
-                Dim regForm As New RegisterFrm
                 vCustID = CDbl(parts(0).Replace(vbCr, ""))
                 vCustName = parts(1).Replace(vbCr, "")
                 vNextOrd = CDbl(parts(2).Replace(vbCr, ""))

@@ -311,59 +311,59 @@ Public Class Shape1frm
     Function RESAT_DATA() As Boolean
         Try
         If (htxt.Visible) Then
-            height0 = htxt.Text.Trim.ToString
+            height0 = htxt.Text.Trim
         Else
             height0 = 0
         End If
 
         If (h1txt.Visible) Then
-            height1 = h1txt.Text.Trim.ToString
+            height1 = h1txt.Text.Trim
         Else
             height1 = 0
         End If
         If (h2txt.Visible) Then
-            height2 = h2txt.Text.Trim.ToString()
+            height2 = h2txt.Text.Trim
         Else
             height2 = 0
         End If
 
         If (Ltxt.Visible) Then
-            lenght = Ltxt.Text.Trim.ToString
+            lenght = Ltxt.Text.Trim
         Else
             lenght = 0
         End If
 
         If (l1txt.Visible) Then
-            lenght1 = l1txt.Text.Trim.ToString
+            lenght1 = l1txt.Text.Trim
         Else
             lenght1 = 0
         End If
 
         If (RTXT.Visible) Then
-            rad = RTXT.Text.Trim.ToString
+            rad = RTXT.Text.Trim
         Else
             rad = 0
         End If
 
         If (R1TXT.Visible) Then
-            rad1 = R1TXT.Text.Trim.ToString
+            rad1 = R1TXT.Text.Trim
         Else
             rad1 = 0
         End If
 
         If (R2TXT.Visible) Then
-            rad2 = R2TXT.Text.Trim.ToString
+            rad2 = R2TXT.Text.Trim
         Else
             rad2 = 0
         End If
         If (R3TXT.Visible) Then
-            rad3 = R3TXT.Text.Trim.ToString
+            rad3 = R3TXT.Text.Trim
         Else
             rad3 = 0
         End If
 
         If (L2TXT.Visible) Then
-            lenght2 = L2TXT.Text.Trim.ToString
+            lenght2 = L2TXT.Text.Trim
         Else
             lenght2 = 0
         End If

@@ -83,12 +83,12 @@ Public Class frmMain
         Try
             For Each Form As Form In Me.MdiChildren
                 If InStr(strChilds, Form.Name) > 0 Then
-                    If strChilds.ToString.Length > 0 Then
-                        strChilds = Replace(strChilds, Form.Name, "").ToString
+                    If strChilds.Length > 0 Then
+                        strChilds = Replace(strChilds, Form.Name, "")
                     End If
                     ' Removing a name from the middle leaves ",,", which collapses back to a
                     ' single separator.
-                    If strChilds.ToString.Length > 0 Then strChilds = Replace(strChilds, ",,", ",").ToString
+                    If strChilds.Length > 0 Then strChilds = Replace(strChilds, ",,", ",")
                 End If
                 Form.Close()
             Next

@@ -14,7 +14,7 @@ Public Class frmSearch
     Private Sub FillCombo(ByRef cMb As ComboBox)
         Dim RsTmp As New ADODB.Recordset
         With RsTmp
-            If .State = 1 Then .Close()
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
             .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .Open("Select Distinct Rec_Code,Glass from GlassMaster where Gls_Code>0 and IsAvailable", conn, ADODB.CursorTypeEnum.adOpenUnspecified, ADODB.LockTypeEnum.adLockUnspecified)
             ' With no rows returned, the combo keeps its previous items, because Clear only runs
@@ -163,7 +163,7 @@ Public Class frmSearch
         Dim i As Integer
         Try
             With RsTmp
-                If .State = 1 Then .Close()
+                If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
                 .CursorLocation = ADODB.CursorLocationEnum.adUseClient
                 Query = FindField("SearchRes", "distinct Master.Code", strCriteria)
                 If Query = "" Then
@@ -218,7 +218,7 @@ Public Class frmSearch
                 .Close()
             End With
         Catch
-            If RsTmp.State = 1 Then RsTmp.Close()
+            If RsTmp.State = ADODB.ObjectStateEnum.adStateOpen Then RsTmp.Close()
             Me.lblMsg.Text = "Unable to open selected order."
         End Try
     End Sub
@@ -254,13 +254,13 @@ Public Class frmSearch
 
     Private Sub cmdCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
         ' On an empty grid RowSel is row 1, whose code cell is blank.
-        If Me.grd.TextMatrix(Me.grd.RowSel, 7).ToString = "" Then
+        If Me.grd.TextMatrix(Me.grd.RowSel, 7) = "" Then
             MsgBox("Order is Empty")
             Exit Sub
         End If
 
         ' Copy and Open differ in strOrderStat (0 here, 1 for Open) and in registering "isSearch".
-        OrdersFrm.strAddOrders = Me.grd.TextMatrix(Me.grd.RowSel, 7).ToString & "#*"
+        OrdersFrm.strAddOrders = Me.grd.TextMatrix(Me.grd.RowSel, 7) & "#*"
         OrdersFrm.strOrderStat = 0
 
         ' InStr keeps "isSearch" from being added twice to the comma-separated list.
@@ -275,12 +275,12 @@ Public Class frmSearch
     End Sub
 
     Private Sub cmdOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOpen.Click
-        If Me.grd.TextMatrix(Me.grd.RowSel, 7).ToString = "" Then
+        If Me.grd.TextMatrix(Me.grd.RowSel, 7) = "" Then
             MsgBox("Order is Empty")
             Exit Sub
         End If
 
-        OrdersFrm.strAddOrders = Me.grd.TextMatrix(Me.grd.RowSel, 7).ToString & "#*"
+        OrdersFrm.strAddOrders = Me.grd.TextMatrix(Me.grd.RowSel, 7) & "#*"
         OrdersFrm.strOrderStat = 1
         frmMain.ToolStripButton1_Click(Nothing, Nothing)
         Me.Close()

@@ -22,7 +22,7 @@ Public Class frmSendFile
             dlgOpn.InitialDirectory = IIf(str = "", Application.StartupPath, IO.Path.GetDirectoryName(IO.Path.Combine(Application.StartupPath, "bin", "DataFiles", str)))
             dlgOpn.FileName = ""
             Me.dlgOpn.ShowDialog()
-            txtAttach.Text = dlgOpn.FileName.ToString
+            txtAttach.Text = dlgOpn.FileName
             If txtAttach.Text = "" Then
                 vFileName = ""
             Else
@@ -84,8 +84,8 @@ Public Class frmSendFile
     Private Sub SearchOrders()
         Dim rs As New ADODB.Recordset
         With rs
-            If .State = 1 Then .Close()
-            .CursorLocation = 3
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
             .Open("Select * from Master " & _
                   " Where Grp_Code='FILE' order by val(OrderText) desc", conn)
             If .RecordCount > 0 Then
@@ -206,7 +206,7 @@ Public Class frmSendFile
                 ' text written to tz_pro. Order "57" with "b.pdf" becomes "57b.pdf", which is what
                 ' the grid shows and double-click opens. An existing copy is never overwritten.
                 If File.Exists(Application.StartupPath & "\bin\DataFiles\" & txtOrder.Text & vFileName) = False Then
-                    File.Copy(txtAttach.Text.ToString, Application.StartupPath & "\bin\DataFiles\" & txtOrder.Text & vFileName)
+                    File.Copy(txtAttach.Text, Application.StartupPath & "\bin\DataFiles\" & txtOrder.Text & vFileName)
                 End If
 
             End If
@@ -254,12 +254,11 @@ Public Class frmSendFile
         Try
 
             Dim strSenderName = Replace(vCustName, " ", "-")
-            Dim From As New MailAddress("<" & strSenderName.ToString & "@company1.example>")
+            Dim From As New MailAddress("<" & strSenderName & "@company1.example>")
             Dim ToEmail As String = ""
 
             Dim message As New MailMessage()
 
-            Dim TheEmail As String = "mail.company.example"
             Dim TheUserName As String = "SMTP_USER"
             Dim ThePassword As String = "SMTP_PASSWORD"
 
@@ -289,11 +288,9 @@ Public Class frmSendFile
 
             message.Body = strBody
 
-            Dim Attach As Boolean = False
             If (txtAttach.Text.Trim <> "") Then
                 FileAttachment = New System.Net.Mail.Attachment(txtAttach.Text)
                 message.Attachments.Add(FileAttachment)
-                Attach = True
             End If
 
             Smtp_Server.Send(message)
@@ -345,7 +342,7 @@ Public Class frmSendFile
     Private Sub grdRecords_DblClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdRecords.DblClick
         ' Column 6 holds the stored file name, which is opened from bin\DataFiles with its
         ' associated program.
-        If (grdRecords.TextMatrix(grdRecords.RowSel, 6).ToString.Trim <> "") Then
+        If (grdRecords.TextMatrix(grdRecords.RowSel, 6).Trim <> "") Then
             Try
                 Dim proc As New Process
                 Dim proci As New System.Diagnostics.ProcessStartInfo
@@ -353,7 +350,7 @@ Public Class frmSendFile
                 proci.Verb = "Open"
                 proci.WindowStyle = ProcessWindowStyle.Maximized
 
-                proci.FileName = IO.Path.Combine(Application.StartupPath, "bin", "DataFiles", grdRecords.TextMatrix(grdRecords.RowSel, 6).ToString)
+                proci.FileName = IO.Path.Combine(Application.StartupPath, "bin", "DataFiles", grdRecords.TextMatrix(grdRecords.RowSel, 6))
                 proci.UseShellExecute = True
                 ' Mono's shell execute starts only programs; there xdg-open opens the file.
                 If Environment.OSVersion.Platform = PlatformID.Unix Then proci.Arguments = """" & proci.FileName & """" : proci.FileName = "xdg-open"

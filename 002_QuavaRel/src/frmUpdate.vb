@@ -19,7 +19,7 @@ Public Class frmUpdate
         Dim dataLength As Long, i, j As Integer
         Dim strSQL As String
         Me.WebBrowser1.Refresh()
-        strtext = Me.WebBrowser1.DocumentText.ToString
+        strtext = Me.WebBrowser1.DocumentText
         Me.cmdUpdate.Enabled = False
         Me.ProgressBar1.Tag = 100
 
@@ -60,19 +60,19 @@ Public Class frmUpdate
             For i = LBound(strarray) To UBound(strarray)
                 strSQL = ""
                 ' Each line must read "code;name": the ';' may not be the first character.
-                If Len(Trim(strarray(i).ToString)) > 2 And InStr(Trim(strarray(i).ToString), ";") > 1 Then
+                If Len(Trim(strarray(i))) > 2 And InStr(Trim(strarray(i)), ";") > 1 Then
                     strline = Split(strarray(i), ";")
                     If LBound(strline) < UBound(strline) And UBound(strline) >= 1 Then
 
                         ' Names match trimmed and upper-cased; quotes are doubled for the SQL
                         ' literal.
-                        If IsExist("GlassMaster", "ucase(trim(Glass)) = '" & Replace(CStr(strline(1)).Trim.ToUpper, "'", "''") & "'") Then
-                            strSQL = "Update GlassMaster Set IsAvailable=True where ucase(trim(Glass)) = '" & Replace(CStr(strline(1)).Trim.ToUpper, "'", "''") & "'"
+                        If IsExist("GlassMaster", "ucase(trim(Glass)) = '" & Replace(strline(1).Trim.ToUpper, "'", "''") & "'") Then
+                            strSQL = "Update GlassMaster Set IsAvailable=True where ucase(trim(Glass)) = '" & Replace(strline(1).Trim.ToUpper, "'", "''") & "'"
                         Else
                             ' A non-numeric code gives Val = 0.
                             strSQL = "insert into GlassMaster(Rec_Code,Gls_Code,Glass,IsAvailable) " & _
                                 " Values(" & Val(MaxCode("GlassMaster", "Rec_Code", "")) & _
-                                "," & Val(strline(0).ToString) & ",'" & Replace(strline(1).ToString, "'", "''") & "',True)"
+                                "," & Val(strline(0)) & ",'" & Replace(strline(1), "'", "''") & "',True)"
                         End If
                         conn.Execute(strSQL)
                     End If
